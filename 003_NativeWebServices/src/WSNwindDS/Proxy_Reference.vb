@@ -50,13 +50,23 @@ Namespace WSNwindDS
         InputOutput
     End Enum
     
-    Public Delegate Sub sqlbatchCompletedEventHandler(ByVal sender As Object, ByVal e As sqlbatchCompletedEventArgs)
+    '''<remarks/>
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://schemas.microsoft.com/sqlserver/2004/sqltypes")>  _
+    Public Enum sqlDbTypeEnum
+        
+        NVarChar
+    End Enum
     
-    Public Delegate Sub s1MsgTenMostExpensiveProductsSoapInCompletedEventHandler(ByVal sender As Object, ByVal e As s1MsgTenMostExpensiveProductsSoapInCompletedEventArgs)
-    
-    Public Delegate Sub s1MsgCustomerOrderHistorySoapInCompletedEventHandler(ByVal sender As Object, ByVal e As s1MsgCustomerOrderHistorySoapInCompletedEventArgs)
-    
-    Public Delegate Sub s1MsgSalesByCategorySoapInCompletedEventHandler(ByVal sender As Object, ByVal e As s1MsgSalesByCategorySoapInCompletedEventArgs)
-    
-    Public Delegate Sub s1MsgEmployeeSalesByCountrySoapInCompletedEventHandler(ByVal sender As Object, ByVal e As s1MsgEmployeeSalesByCountrySoapInCompletedEventArgs)
+    '''<remarks/>
+    <System.SerializableAttribute(),  _
+     System.Xml.Serialization.XmlTypeAttribute(Namespace:="http://schemas.microsoft.com/sqlserver/2004/SOAP/types/SqlTransaction")>  _
+    Public Enum SqlTransactionType
+        
+        Begin
+        
+        Commit
+        
+        Rollback
+    End Enum
 End Namespace

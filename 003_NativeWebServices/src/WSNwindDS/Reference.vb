@@ -39,7 +39,7 @@ Namespace WSNwindDS
         '''<remarks/>
         Public Sub New()
             MyBase.New
-            Me.Url = Global.NativeWebServices.My.MySettings.Default.NativeWebServices_WSNwindDS_NorthwindDS
+            Me.Url = Global.NativeWebServices.Settings.Default.NativeWebServices_WSNwindDS_NorthwindDS
             ' A URL on localhost with a port from 1024 to 5000 gets the caller's Windows
             ' credentials by default. Any other URL is flagged as explicit from the start, so
             ' changing Url never alters its credentials.

@@ -41,7 +41,7 @@ Namespace WSNwindEP
             MyBase.New
             ' A settings value that is not an absolute URI makes IsLocalFileSystemWebService
             ' throw, so construction fails.
-            Me.Url = Global.NativeWebServices.My.MySettings.Default.NativeWebServices_WSNwindEP_NorthwindEP
+            Me.Url = Global.NativeWebServices.Settings.Default.NativeWebServices_WSNwindEP_NorthwindEP
             ' A localhost address on ports 1024 to 5000 is called with the current Windows
             ' credentials. The flag stays false so a later move to a non-local Url can undo this.
             If (Me.IsLocalFileSystemWebService(Me.Url) = true) Then

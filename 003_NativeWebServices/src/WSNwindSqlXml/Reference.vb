@@ -34,7 +34,7 @@ Namespace WSNwindSqlXml
             MyBase.New
             ' Setting Url here, rather than MyBase.Url, runs the credential check in the shadowing
             ' Url setter.
-            Me.Url = Global.NativeWebServices.My.MySettings.Default.NativeWebServices_WSNwindSqlXml_NwindWS
+            Me.Url = Global.NativeWebServices.Settings.Default.NativeWebServices_WSNwindSqlXml_NwindWS
             ' For a local endpoint, default credentials are turned on and the choice is marked
             ' automatic, so the Url setter may undo it later. For any other endpoint the setting
             ' is left alone and the choice is treated as explicit.
