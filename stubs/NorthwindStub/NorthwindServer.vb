@@ -1,0 +1,291 @@
+' Stand-in for the Northwind SOAP services that can't be had here: a SQL Server native SOAP
+' endpoint published as NorthwindDS (/wsnwindds, rowsets as DataSets) and NorthwindEP (/wsnwindep,
+' raw result streams), and the SQLXML web service NwindWS (/SqlXml30/NwindWS). Every answer is
+' computed by SQLite from the sample in stubs/northwind.sql.
+Imports System.Data
+Imports System.Net
+Imports System.Xml
+Imports Mono.Data.Sqlite
+
+Public Class NorthwindServer
+
+    Private Const SoapNs As String = "http://schemas.xmlsoap.org/soap/envelope/"
+    Private Const XsiNs As String = "http://www.w3.org/2001/XMLSchema-instance"
+    Private Const SqlSoapNs As String = "http://schemas.microsoft.com/sqlserver/2004/SOAP"
+
+    Private ReadOnly listener As New HttpListener()
+    Private ReadOnly database As SqliteConnection
+
+    Public Sub New(ByVal port As Integer)
+        listener.Prefixes.Add("http://localhost:" & port & "/")
+        database = New SqliteConnection("Data Source=:memory:")
+        database.Open()
+        Using script As New IO.StreamReader(GetType(NorthwindServer).Assembly.GetManifestResourceStream("northwind.sql")), load As SqliteCommand = database.CreateCommand()
+            load.CommandText = script.ReadToEnd()
+            load.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    Public Sub Start()
+        listener.Start()
+        listener.BeginGetContext(AddressOf OnRequest, Nothing)
+    End Sub
+
+    Public Sub [Stop]()
+        listener.Close()
+        database.Close()
+    End Sub
+
+    Private Sub OnRequest(ByVal ar As IAsyncResult)
+        Dim context As HttpListenerContext
+        Try
+            context = listener.EndGetContext(ar)
+            listener.BeginGetContext(AddressOf OnRequest, Nothing)
+        Catch ex As Exception When TypeOf ex Is ObjectDisposedException OrElse TypeOf ex Is HttpListenerException
+            Return
+        End Try
+        Dim reply As New IO.MemoryStream()
+        Try
+            Dim request As New XmlDocument()
+            request.Load(context.Request.InputStream)
+            Dim body As XmlElement = CType(request.DocumentElement.Item("Body", SoapNs), XmlElement)
+            Dim operation As XmlElement = Nothing
+            For Each node As XmlNode In body.ChildNodes
+                If node.NodeType = XmlNodeType.Element Then operation = CType(node, XmlElement) : Exit For
+            Next
+            Using writer As XmlWriter = StartEnvelope(reply)
+                Answer(context.Request.Url.AbsolutePath.TrimEnd("/"c), operation, writer)
+            End Using
+            context.Response.StatusCode = 200
+        Catch ex As Exception
+            reply.SetLength(0)
+            Using writer As XmlWriter = StartEnvelope(reply)
+                writer.WriteStartElement("soap", "Fault", SoapNs)
+                writer.WriteElementString("faultcode", "soap:Client")
+                writer.WriteElementString("faultstring", ex.Message)
+                writer.WriteElementString("detail", "")
+                writer.WriteEndElement()
+            End Using
+            context.Response.StatusCode = 500
+        End Try
+        context.Response.ContentType = "text/xml; charset=utf-8"
+        context.Response.ContentLength64 = reply.Length
+        reply.WriteTo(context.Response.OutputStream)
+        context.Response.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Writes {Operation}Response, in the request element's namespace, for the endpoint at path.
+    ''' </summary>
+    Private Sub Answer(ByVal path As String, ByVal operation As XmlElement, ByVal writer As XmlWriter)
+        Dim typesNs As String
+        Dim endpoint As String = path.ToLowerInvariant()
+        Select Case endpoint
+            Case "/wsnwindds", "/wsnwindep"
+                typesNs = "http://schemas.microsoft.com/sqlserver/2004/SOAP/types/"
+            Case "/sqlxml30/nwindws"
+                typesNs = "http://schemas.microsoft.com/SQLServer/2001/12/SOAP/types/"
+            Case Else
+                Throw New ArgumentException("No service at " & path)
+        End Select
+        Dim isBatch As Boolean = operation.LocalName = "sqlbatch" AndAlso operation.NamespaceURI = SqlSoapNs AndAlso endpoint <> "/sqlxml30/nwindws"
+        Dim items As List(Of Object) = If(isBatch, RunBatch(operation), New List(Of Object) From {Report(operation), 0})
+        writer.WriteStartElement(operation.LocalName & "Response", operation.NamespaceURI)
+        writer.WriteStartElement(operation.LocalName & "Result", operation.NamespaceURI)
+        If endpoint = "/wsnwindds" AndAlso Not isBatch Then
+            WriteDataSet(CType(items(0), DataSet), writer)
+        Else
+            WriteResultStream(items, typesNs, writer)
+        End If
+        writer.WriteEndElement()
+        If isBatch AndAlso endpoint = "/wsnwindds" Then
+            writer.WriteStartElement("Parameters", SqlSoapNs)
+            Dim parameters As XmlElement = operation.Item("Parameters", SqlSoapNs)
+            If parameters IsNot Nothing Then
+                For Each parameter As XmlNode In parameters.ChildNodes
+                    parameter.WriteTo(writer)
+                Next
+            End If
+            writer.WriteEndElement()
+        End If
+        writer.WriteEndElement()
+    End Sub
+
+    ''' <summary>
+    ''' Runs one of the four reports with the request's arguments as parameters.
+    ''' </summary>
+    Private Function Report(ByVal operation As XmlElement) As DataSet
+        Select Case operation.LocalName
+            Case "CustomerOrderHistory"
+                Return Query("SELECT p.ProductName, SUM(od.Quantity) AS Total FROM Products p " &
+                    "JOIN ""Order Details"" od ON od.ProductID = p.ProductID JOIN Orders o ON o.OrderID = od.OrderID " &
+                    "WHERE o.CustomerID = @CustomerID GROUP BY p.ProductName ORDER BY p.ProductName",
+                    "@CustomerID", Argument(operation, "CustomerID"))
+            Case "EmployeeSalesByCountry"
+                Return Query("SELECT e.Country, e.LastName, e.FirstName, o.ShippedDate, o.OrderID, " &
+                    "ROUND(SUM(od.UnitPrice * od.Quantity * (1 - od.Discount)), 2) AS SaleAmount FROM Employees e " &
+                    "JOIN Orders o ON o.EmployeeID = e.EmployeeID JOIN ""Order Details"" od ON od.OrderID = o.OrderID " &
+                    "WHERE o.ShippedDate BETWEEN @Beginning_Date AND @Ending_Date " &
+                    "GROUP BY o.OrderID ORDER BY o.ShippedDate",
+                    "@Beginning_Date", DateArgument(operation, "Beginning_Date"), "@Ending_Date", DateArgument(operation, "Ending_Date"))
+            Case "SalesByCategory"
+                Return Query("SELECT p.ProductName, ROUND(SUM(od.Quantity * od.UnitPrice * (1 - od.Discount)), 0) AS TotalPurchase " &
+                    "FROM Categories c JOIN Products p ON p.CategoryID = c.CategoryID " &
+                    "JOIN ""Order Details"" od ON od.ProductID = p.ProductID JOIN Orders o ON o.OrderID = od.OrderID " &
+                    "WHERE c.CategoryName = @CategoryName AND strftime('%Y', o.OrderDate) = @OrdYear " &
+                    "GROUP BY p.ProductName ORDER BY p.ProductName",
+                    "@CategoryName", Argument(operation, "CategoryName"), "@OrdYear", Argument(operation, "OrdYear"))
+            Case "TenMostExpensiveProducts"
+                Return Query("SELECT ProductName AS TenMostExpensiveProducts, UnitPrice FROM Products ORDER BY UnitPrice DESC LIMIT 10")
+        End Select
+        Throw New ArgumentException("Unknown operation " & operation.LocalName)
+    End Function
+
+    ''' <summary>
+    ''' The text of the argument element, or Nothing where it is missing or nil.
+    ''' </summary>
+    Private Function Argument(ByVal operation As XmlElement, ByVal name As String) As String
+        Dim element As XmlElement = operation.Item(name, operation.NamespaceURI)
+        If element Is Nothing OrElse element.GetAttribute("nil", XsiNs) = "true" Then Return Nothing
+        Return element.InnerText
+    End Function
+
+    Private Function DateArgument(ByVal operation As XmlElement, ByVal name As String) As String
+        Dim text As String = Argument(operation, name)
+        If text Is Nothing Then Return Nothing
+        Return DateTime.Parse(text, Globalization.CultureInfo.InvariantCulture).ToString("yyyy-MM-dd HH:mm:ss")
+    End Function
+
+    Private Function Query(ByVal sql As String, ByVal ParamArray parameters() As String) As DataSet
+        SyncLock database
+            Using command As SqliteCommand = database.CreateCommand()
+                command.CommandText = sql
+                For i As Integer = 0 To parameters.Length - 1 Step 2
+                    command.Parameters.AddWithValue(parameters(i), If(parameters(i + 1), CObj(DBNull.Value)))
+                Next
+                Using reader As SqliteDataReader = command.ExecuteReader()
+                    Return ToDataSet(reader)
+                End Using
+            End Using
+        End SyncLock
+    End Function
+
+    Private Function ToDataSet(ByVal reader As SqliteDataReader) As DataSet
+        Dim result As New DataSet()
+        Dim table As DataTable = result.Tables.Add("Table")
+        table.Load(reader)
+        Return result
+    End Function
+
+    ''' <summary>
+    ''' Runs each statement of the batch with the request's SqlParameters bound as @name: a rowset
+    ''' gives a DataSet, another statement its row count; an error ends the batch with a SqlMessage.
+    ''' The last item is the result code.
+    ''' </summary>
+    Private Function RunBatch(ByVal operation As XmlElement) As List(Of Object)
+        Dim items As New List(Of Object)()
+        Dim batch As String = If(Argument(operation, "BatchCommands"), "")
+        Dim start As Integer = 0
+        SyncLock database
+            For Each statement As String In SplitStatements(batch)
+                Try
+                    Using command As SqliteCommand = database.CreateCommand()
+                        command.CommandText = statement
+                        Dim parameters As XmlElement = operation.Item("Parameters", SqlSoapNs)
+                        If parameters IsNot Nothing Then
+                            For Each parameter As XmlElement In parameters.ChildNodes.OfType(Of XmlElement)()
+                                Dim value As XmlElement = parameter.Item("Value", parameter.NamespaceURI)
+                                Dim nil As Boolean = value Is Nothing OrElse value.GetAttribute("nil", XsiNs) = "true"
+                                command.Parameters.AddWithValue("@" & parameter.GetAttribute("name"), If(nil, CObj(DBNull.Value), value.InnerText))
+                            Next
+                        End If
+                        Using reader As SqliteDataReader = command.ExecuteReader()
+                            If reader.FieldCount > 0 Then
+                                items.Add(ToDataSet(reader))
+                            Else
+                                items.Add(CLng(reader.RecordsAffected))
+                            End If
+                        End Using
+                    End Using
+                Catch ex As SqliteException
+                    Dim line As Integer = batch.Substring(0, batch.IndexOf(statement, start)).Split(ControlChars.Lf).Length
+                    items.Add(New KeyValuePair(Of Integer, SqliteException)(line, ex))
+                    items.Add(CInt(ex.ErrorCode))
+                    Return items
+                End Try
+                start = batch.IndexOf(statement, start) + statement.Length
+            Next
+        End SyncLock
+        items.Add(0)
+        Return items
+    End Function
+
+    ''' <summary>
+    ''' Splits a batch at the semicolons that stand outside quotes and brackets.
+    ''' </summary>
+    Private Function SplitStatements(ByVal batch As String) As List(Of String)
+        Dim statements As New List(Of String)()
+        Dim closing As Char = Nothing
+        Dim from As Integer = 0
+        For i As Integer = 0 To batch.Length
+            Dim c As Char = If(i < batch.Length, batch(i), ";"c)
+            If closing <> Nothing Then
+                If c = closing Then closing = Nothing
+            ElseIf c = "'"c OrElse c = """"c Then
+                closing = c
+            ElseIf c = "["c Then
+                closing = "]"c
+            ElseIf c = ";"c Then
+                If batch.Substring(from, i - from).Trim().Length > 0 Then statements.Add(batch.Substring(from, i - from))
+                from = i + 1
+            End If
+        Next
+        Return statements
+    End Function
+
+    Private Function StartEnvelope(ByVal reply As IO.Stream) As XmlWriter
+        Dim writer As XmlWriter = XmlWriter.Create(reply, New XmlWriterSettings With {.Encoding = New Text.UTF8Encoding(False), .CloseOutput = False})
+        writer.WriteStartElement("soap", "Envelope", SoapNs)
+        writer.WriteAttributeString("xmlns", "xsi", Nothing, XsiNs)
+        writer.WriteAttributeString("xmlns", "xsd", Nothing, "http://www.w3.org/2001/XMLSchema")
+        writer.WriteStartElement("soap", "Body", SoapNs)
+        Return writer
+    End Function
+
+    Private Sub WriteDataSet(ByVal data As DataSet, ByVal writer As XmlWriter)
+        data.WriteXmlSchema(writer)
+        data.WriteXml(writer, XmlWriteMode.DiffGram)
+    End Sub
+
+    ''' <summary>
+    ''' Writes the items as a result stream: SqlRowSet, SqlRowCount, SqlMessage and SqlResultCode.
+    ''' </summary>
+    Private Sub WriteResultStream(ByVal items As List(Of Object), ByVal typesNs As String, ByVal writer As XmlWriter)
+        Dim streamNs As String = typesNs & "SqlResultStream"
+        For Each item As Object In items
+            If TypeOf item Is DataSet Then
+                writer.WriteStartElement("SqlRowSet", streamNs)
+                WriteDataSet(CType(item, DataSet), writer)
+                writer.WriteEndElement()
+            ElseIf TypeOf item Is Long Then
+                writer.WriteStartElement("SqlRowCount", streamNs)
+                writer.WriteElementString("Count", typesNs & "SqlRowCount", item.ToString())
+                writer.WriteEndElement()
+            ElseIf TypeOf item Is KeyValuePair(Of Integer, SqliteException) Then
+                Dim message As KeyValuePair(Of Integer, SqliteException) = CType(item, KeyValuePair(Of Integer, SqliteException))
+                Dim messageNs As String = typesNs & "SqlMessage"
+                writer.WriteStartElement("SqlMessage", streamNs)
+                writer.WriteElementString("Class", messageNs, "16")
+                writer.WriteElementString("LineNumber", messageNs, message.Key.ToString())
+                writer.WriteElementString("Message", messageNs, message.Value.Message)
+                writer.WriteElementString("Number", messageNs, CInt(message.Value.ErrorCode).ToString())
+                writer.WriteElementString("Server", messageNs, "localhost")
+                writer.WriteElementString("Source", messageNs, "SQLite")
+                writer.WriteElementString("State", messageNs, "1")
+                writer.WriteEndElement()
+            Else
+                writer.WriteElementString("SqlResultCode", streamNs, item.ToString())
+            End If
+        Next
+    End Sub
+End Class
