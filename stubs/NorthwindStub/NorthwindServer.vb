@@ -185,12 +185,11 @@ Public Class NorthwindServer
     Private Function RunBatch(ByVal operation As XmlElement) As List(Of Object)
         Dim items As New List(Of Object)()
         Dim batch As String = If(Argument(operation, "BatchCommands"), "")
-        Dim start As Integer = 0
         SyncLock database
-            For Each statement As String In SplitStatements(batch)
+            For Each statement As KeyValuePair(Of Integer, String) In SplitStatements(batch)
                 Try
                     Using command As SqliteCommand = database.CreateCommand()
-                        command.CommandText = statement
+                        command.CommandText = statement.Value
                         Dim parameters As XmlElement = operation.Item("Parameters", SqlSoapNs)
                         If parameters IsNot Nothing Then
                             For Each parameter As XmlElement In parameters.ChildNodes.OfType(Of XmlElement)()
@@ -208,12 +207,11 @@ Public Class NorthwindServer
                         End Using
                     End Using
                 Catch ex As SqliteException
-                    Dim line As Integer = batch.Substring(0, batch.IndexOf(statement, start)).Split(ControlChars.Lf).Length
+                    Dim line As Integer = batch.Substring(0, statement.Key).Split(ControlChars.Lf).Length
                     items.Add(New KeyValuePair(Of Integer, SqliteException)(line, ex))
                     items.Add(CInt(ex.ErrorCode))
                     Return items
                 End Try
-                start = batch.IndexOf(statement, start) + statement.Length
             Next
         End SyncLock
         items.Add(0)
@@ -221,10 +219,11 @@ Public Class NorthwindServer
     End Function
 
     ''' <summary>
-    ''' Splits a batch at the semicolons that stand outside quotes and brackets.
+    ''' Splits a batch at the semicolons that stand outside quotes and brackets; each statement
+    ''' comes with the offset of its first word in the batch.
     ''' </summary>
-    Private Function SplitStatements(ByVal batch As String) As List(Of String)
-        Dim statements As New List(Of String)()
+    Private Function SplitStatements(ByVal batch As String) As List(Of KeyValuePair(Of Integer, String))
+        Dim statements As New List(Of KeyValuePair(Of Integer, String))()
         Dim closing As Char = Nothing
         Dim from As Integer = 0
         For i As Integer = 0 To batch.Length
@@ -236,7 +235,9 @@ Public Class NorthwindServer
             ElseIf c = "["c Then
                 closing = "]"c
             ElseIf c = ";"c Then
-                If batch.Substring(from, i - from).Trim().Length > 0 Then statements.Add(batch.Substring(from, i - from))
+                Dim statement As String = batch.Substring(from, i - from)
+                Dim blank As Integer = statement.Length - statement.TrimStart().Length
+                If blank < statement.Length Then statements.Add(New KeyValuePair(Of Integer, String)(from + blank, statement))
                 from = i + 1
             End If
         Next
