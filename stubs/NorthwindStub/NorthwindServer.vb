@@ -115,37 +115,49 @@ Public Class NorthwindServer
     ''' Runs one of the four reports with the request's arguments as parameters.
     ''' </summary>
     Private Function Report(ByVal operation As XmlElement) As DataSet
+        Dim sql As String
+        Dim parameters As New List(Of KeyValuePair(Of String, String))()
         Select Case operation.LocalName
             Case "CustomerOrderHistory"
-                Return Query("SELECT p.ProductName, SUM(od.Quantity) AS Total FROM Products p " &
+                sql = "SELECT p.ProductName, SUM(od.Quantity) AS Total FROM Products p " &
                     "JOIN ""Order Details"" od ON od.ProductID = p.ProductID JOIN Orders o ON o.OrderID = od.OrderID " &
-                    "WHERE o.CustomerID = @CustomerID GROUP BY p.ProductName ORDER BY p.ProductName",
-                    "@CustomerID", Argument(operation, "CustomerID"))
+                    "WHERE o.CustomerID = @CustomerID GROUP BY p.ProductName ORDER BY p.ProductName"
+                parameters.Add(New KeyValuePair(Of String, String)("@CustomerID", Argument(operation, "CustomerID")))
             Case "EmployeeSalesByCountry"
-                Return Query("SELECT e.Country, e.LastName, e.FirstName, o.ShippedDate, o.OrderID, " &
+                sql = "SELECT e.Country, e.LastName, e.FirstName, o.ShippedDate, o.OrderID, " &
                     "ROUND(SUM(od.UnitPrice * od.Quantity * (1 - od.Discount)), 2) AS SaleAmount FROM Employees e " &
                     "JOIN Orders o ON o.EmployeeID = e.EmployeeID JOIN ""Order Details"" od ON od.OrderID = o.OrderID " &
                     "WHERE o.ShippedDate BETWEEN @Beginning_Date AND @Ending_Date " &
-                    "GROUP BY o.OrderID ORDER BY o.ShippedDate",
-                    "@Beginning_Date", DateArgument(operation, "Beginning_Date"), "@Ending_Date", DateArgument(operation, "Ending_Date"))
+                    "GROUP BY o.OrderID ORDER BY o.ShippedDate"
+                parameters.Add(New KeyValuePair(Of String, String)("@Beginning_Date", DateArgument(operation, "Beginning_Date")))
+                parameters.Add(New KeyValuePair(Of String, String)("@Ending_Date", DateArgument(operation, "Ending_Date")))
             Case "SalesByCategory"
-                Return Query("SELECT p.ProductName, ROUND(SUM(od.Quantity * od.UnitPrice * (1 - od.Discount)), 0) AS TotalPurchase " &
+                sql = "SELECT p.ProductName, ROUND(SUM(od.Quantity * od.UnitPrice * (1 - od.Discount)), 0) AS TotalPurchase " &
                     "FROM Categories c JOIN Products p ON p.CategoryID = c.CategoryID " &
                     "JOIN ""Order Details"" od ON od.ProductID = p.ProductID JOIN Orders o ON o.OrderID = od.OrderID " &
                     "WHERE c.CategoryName = @CategoryName AND strftime('%Y', o.OrderDate) = @OrdYear " &
-                    "GROUP BY p.ProductName ORDER BY p.ProductName",
-                    "@CategoryName", Argument(operation, "CategoryName"), "@OrdYear", Argument(operation, "OrdYear"))
+                    "GROUP BY p.ProductName ORDER BY p.ProductName"
+                parameters.Add(New KeyValuePair(Of String, String)("@CategoryName", Argument(operation, "CategoryName")))
+                parameters.Add(New KeyValuePair(Of String, String)("@OrdYear", Argument(operation, "OrdYear")))
             Case "TenMostExpensiveProducts"
-                Return Query("SELECT ProductName AS TenMostExpensiveProducts, UnitPrice FROM Products ORDER BY UnitPrice DESC LIMIT 10")
+                sql = "SELECT ProductName AS TenMostExpensiveProducts, UnitPrice FROM Products ORDER BY UnitPrice DESC LIMIT 10"
+            Case Else
+                Throw New ArgumentException("Unknown operation " & operation.LocalName)
         End Select
-        Throw New ArgumentException("Unknown operation " & operation.LocalName)
+        Return CType(Execute(sql, parameters), DataSet)
     End Function
 
     ''' <summary>
     ''' The text of the argument element, or Nothing where it is missing or nil.
     ''' </summary>
     Private Function Argument(ByVal operation As XmlElement, ByVal name As String) As String
-        Dim element As XmlElement = operation.Item(name, operation.NamespaceURI)
+        Return ValueOf(operation.Item(name, operation.NamespaceURI))
+    End Function
+
+    ''' <summary>
+    ''' The text of the element, or Nothing where it is missing or nil.
+    ''' </summary>
+    Private Function ValueOf(ByVal element As XmlElement) As String
         If element Is Nothing OrElse element.GetAttribute("nil", XsiNs) = "true" Then Return Nothing
         Return element.InnerText
     End Function
@@ -156,25 +168,25 @@ Public Class NorthwindServer
         Return DateTime.Parse(text, Globalization.CultureInfo.InvariantCulture).ToString("yyyy-MM-dd HH:mm:ss")
     End Function
 
-    Private Function Query(ByVal sql As String, ByVal ParamArray parameters() As String) As DataSet
+    ''' <summary>
+    ''' Runs one statement with the parameters bound (Nothing as NULL): a rowset comes back as a
+    ''' DataSet, another statement as the count of rows it changed.
+    ''' </summary>
+    Private Function Execute(ByVal sql As String, ByVal parameters As List(Of KeyValuePair(Of String, String))) As Object
         SyncLock database
             Using command As SqliteCommand = database.CreateCommand()
                 command.CommandText = sql
-                For i As Integer = 0 To parameters.Length - 1 Step 2
-                    command.Parameters.AddWithValue(parameters(i), If(parameters(i + 1), CObj(DBNull.Value)))
+                For Each parameter As KeyValuePair(Of String, String) In parameters
+                    command.Parameters.AddWithValue(parameter.Key, If(parameter.Value, CObj(DBNull.Value)))
                 Next
                 Using reader As SqliteDataReader = command.ExecuteReader()
-                    Return ToDataSet(reader)
+                    If reader.FieldCount = 0 Then Return CLng(reader.RecordsAffected)
+                    Dim result As New DataSet()
+                    result.Tables.Add("Table").Load(reader)
+                    Return result
                 End Using
             End Using
         End SyncLock
-    End Function
-
-    Private Function ToDataSet(ByVal reader As SqliteDataReader) As DataSet
-        Dim result As New DataSet()
-        Dim table As DataTable = result.Tables.Add("Table")
-        table.Load(reader)
-        Return result
     End Function
 
     ''' <summary>
@@ -185,27 +197,17 @@ Public Class NorthwindServer
     Private Function RunBatch(ByVal operation As XmlElement) As List(Of Object)
         Dim items As New List(Of Object)()
         Dim batch As String = If(Argument(operation, "BatchCommands"), "")
+        Dim parameters As New List(Of KeyValuePair(Of String, String))()
+        Dim sqlParameters As XmlElement = operation.Item("Parameters", SqlSoapNs)
+        If sqlParameters IsNot Nothing Then
+            For Each parameter As XmlElement In sqlParameters.ChildNodes.OfType(Of XmlElement)()
+                parameters.Add(New KeyValuePair(Of String, String)("@" & parameter.GetAttribute("name"), ValueOf(parameter.Item("Value", parameter.NamespaceURI))))
+            Next
+        End If
         SyncLock database
             For Each statement As KeyValuePair(Of Integer, String) In SplitStatements(batch)
                 Try
-                    Using command As SqliteCommand = database.CreateCommand()
-                        command.CommandText = statement.Value
-                        Dim parameters As XmlElement = operation.Item("Parameters", SqlSoapNs)
-                        If parameters IsNot Nothing Then
-                            For Each parameter As XmlElement In parameters.ChildNodes.OfType(Of XmlElement)()
-                                Dim value As XmlElement = parameter.Item("Value", parameter.NamespaceURI)
-                                Dim nil As Boolean = value Is Nothing OrElse value.GetAttribute("nil", XsiNs) = "true"
-                                command.Parameters.AddWithValue("@" & parameter.GetAttribute("name"), If(nil, CObj(DBNull.Value), value.InnerText))
-                            Next
-                        End If
-                        Using reader As SqliteDataReader = command.ExecuteReader()
-                            If reader.FieldCount > 0 Then
-                                items.Add(ToDataSet(reader))
-                            Else
-                                items.Add(CLng(reader.RecordsAffected))
-                            End If
-                        End Using
-                    End Using
+                    items.Add(Execute(statement.Value, parameters))
                 Catch ex As SqliteException
                     Dim line As Integer = batch.Substring(0, statement.Key).Split(ControlChars.Lf).Length
                     items.Add(New KeyValuePair(Of Integer, SqliteException)(line, ex))
