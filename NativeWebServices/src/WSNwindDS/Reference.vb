@@ -341,11 +341,11 @@ Namespace WSNwindDS
         ''' Example: a parameter with maxLength 1 is written with no maxLength attribute at all,
         ''' while maxLength 50 is written out.
         ''' </summary>
-        Private maxLengthField As Long = CType(1,Long)
+        Private maxLengthField As Long = 1
         
-        Private precisionField As Byte = CType(18,Byte)
+        Private precisionField As Byte = 18
         
-        Private scaleField As Byte = CType(0,Byte)
+        Private scaleField As Byte = 0
         
         Private clrTypeNameField As String = ""
         
